@@ -12,6 +12,11 @@ Public Class PruebasObjetoPanel
     Private ReadOnly clicks As New List(Of Object())
     Private ReadOnly movimientos As New List(Of Object())
 
+    '-- Controles interiores, por su nombre
+    Private ReadOnly Boton As Button = panel.Controls("cmdBoton")
+    Private ReadOnly Imagen As PictureBox = panel.Controls("picImagen")
+    Private ReadOnly Etiqueta As Label = panel.Controls("lblTexto")
+
     Sub New()
         formulario.Controls.Add(panel)
         AddHandler panel.ClickBoton, Sub(sender, contenedor) clicks.Add({sender, contenedor})
@@ -22,25 +27,6 @@ Public Class PruebasObjetoPanel
     Public Sub Dispose() Implements IDisposable.Dispose
         formulario.Dispose()
     End Sub
-
-    '-- Controles interiores, por su nombre
-    Private ReadOnly Property Boton As Button
-        Get
-            Return panel.Controls("cmdBoton")
-        End Get
-    End Property
-
-    Private ReadOnly Property Imagen As PictureBox
-        Get
-            Return panel.Controls("picImagen")
-        End Get
-    End Property
-
-    Private ReadOnly Property Etiqueta As Label
-        Get
-            Return panel.Controls("lblTexto")
-        End Get
-    End Property
 
     ' Levanta el evento desde el propio control interior, por su OnClick u OnMouseMove protegido.
     Private Shared Sub Levantar(control As Control, metodo As String, e As EventArgs)
