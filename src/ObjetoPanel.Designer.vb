@@ -34,7 +34,7 @@ Partial Class ObjetoPanel
         'cmdBoton
         '
         Me.cmdBoton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.cmdBoton.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cmdBoton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmdBoton.Location = New System.Drawing.Point(64, 68)
         Me.cmdBoton.Name = "cmdBoton"
         Me.cmdBoton.Size = New System.Drawing.Size(72, 76)

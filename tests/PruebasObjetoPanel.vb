@@ -66,6 +66,9 @@ Public Class PruebasObjetoPanel
     <Fact>
     Public Sub Job2_CadaValorLlegaAlControlInterior()
         Dim imagenBoton As New Bitmap(4, 4)
+        Using g As Graphics = Graphics.FromImage(imagenBoton)
+            g.Clear(Color.Orange)
+        End Using
         Dim fuenteBoton As New Font(FontFamily.GenericSansSerif, 11)
         Dim fuenteLabel As New Font(FontFamily.GenericSerif, 13)
 
@@ -96,6 +99,13 @@ Public Class PruebasObjetoPanel
         Assert.Equal(Color.White, Etiqueta.ForeColor)
         Assert.Equal(Color.Black, Etiqueta.BackColor)
         Assert.Equal(ContentAlignment.BottomRight, Etiqueta.TextAlign)
+
+        ' El botón dibuja su marco, su fondo y su imagen
+        Dim dibujo As New Bitmap(Boton.Width, Boton.Height)
+        Boton.DrawToBitmap(dibujo, New Rectangle(Point.Empty, Boton.Size))
+        Assert.Equal(Color.Blue.ToArgb(), dibujo.GetPixel(0, 0).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), dibujo.GetPixel(1, 1).ToArgb())
+        Assert.Contains(Color.Orange.ToArgb(), From x In Enumerable.Range(0, dibujo.Width), y In Enumerable.Range(0, dibujo.Height) Select dibujo.GetPixel(x, y).ToArgb())
     End Sub
 
     <Fact>
