@@ -30,9 +30,9 @@ Public Class ObjetoPanel
             ' With no picture the button is always shown and the picture hidden, whatever value
             ' asks for, so the getter can read back differently from what was set. Visibility is
             ' only worked out here, so assign ImagenPictureBox before this property.
-            If picImagen.Image Is Nothing = True Then
-                cmdBoton.Visible = 1
-                picImagen.Visible = 0
+            If picImagen.Image Is Nothing Then
+                cmdBoton.Visible = True
+                picImagen.Visible = False
             Else
                 cmdBoton.Visible = value
                 picImagen.Visible = Not value
@@ -47,9 +47,9 @@ Public Class ObjetoPanel
         Set(ByVal value As Boolean)
             ' Same rule as MostrarBoton: with no picture the button always wins, and value only
             ' chooses between the two once a picture is set.
-            If picImagen.Image Is Nothing = True Then
-                cmdBoton.Visible = 1
-                picImagen.Visible = 0
+            If picImagen.Image Is Nothing Then
+                cmdBoton.Visible = True
+                picImagen.Visible = False
             Else
                 cmdBoton.Visible = Not value
                 picImagen.Visible = value
@@ -188,10 +188,9 @@ Public Class ObjetoPanel
         End Get
         Set(ByVal value As Boolean)
             lblTexto.Visible = value
-            ' False equals 0 here, so hiding the caption lets the picture and button take the full
-            ' height. Heights come from the current Me.Height and are not recomputed if the tile
-            ' is resized later.
-            If value = 0 Then
+            ' Hiding the caption lets the picture and button take the full height. Heights come
+            ' from the current Me.Height and are not recomputed if the tile is resized later.
+            If Not value Then
                 picImagen.Height = Me.Height
                 cmdBoton.Height = Me.Height
             Else
