@@ -7,9 +7,9 @@ Public Class ObjetoPanel
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
         cmdBoton.Top = 132
+        cmdBoton.Left = 136
         ' The button starts at the same size as the picture box, 16 by 20 from the designer, so
         ' swapping between them keeps the footprint.
-        cmdBoton.Left = 136
         cmdBoton.Height = picImagen.Height
         cmdBoton.Width = picImagen.Width
         '-- Tags Muerto
