@@ -1,5 +1,3 @@
-Imports PanelTactil
-
 ''' <summary>
 ''' Formulario anfitrión de ejemplo: tres ObjetoPanel y una línea en la salida por cada evento.
 ''' </summary>
