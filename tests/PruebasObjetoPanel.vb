@@ -1,8 +1,6 @@
-Imports System.Reflection
-
 ''' <summary>
-''' Un job de ../shared/JOBS.md por prueba, con el ObjetoPanel puesto en un formulario anfitrión
-''' mostrado, y luego las ramas de las que dependen.
+''' Cada uso del ObjetoPanel puesto en un formulario anfitrión mostrado, y las ramas de las que
+''' depende.
 ''' </summary>
 Public Class PruebasObjetoPanel
     Implements IDisposable
@@ -38,7 +36,7 @@ Public Class PruebasObjetoPanel
     End Function
 
     <Fact>
-    Public Sub Job1_ConImagenElIndicadorEligeImagenOBoton()
+    Public Sub ConImagenElIndicadorEligeImagenOBoton()
         panel.ImagenPictureBox = New Bitmap(16, 20)
 
         panel.MostrarImagen = True
@@ -53,7 +51,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job1_SinImagenElBotonSeMuestraSiempre()
+    Public Sub SinImagenElBotonSeMuestraSiempre()
         panel.MostrarImagen = True
         Assert.True(Boton.Visible)
         Assert.False(Imagen.Visible)
@@ -64,7 +62,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job2_CadaValorLlegaAlControlInterior()
+    Public Sub CadaValorLlegaAlControlInterior()
         Dim imagenBoton As New Bitmap(4, 4)
         Using g As Graphics = Graphics.FromImage(imagenBoton)
             g.Clear(Color.Orange)
@@ -109,7 +107,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job3_OcultarYMostrarLaEtiquetaAjustaLaAltura()
+    Public Sub OcultarYMostrarLaEtiquetaAjustaLaAltura()
         panel.VisibleLabel = False
         Assert.False(Etiqueta.Visible)
         Assert.Equal(panel.Height, Imagen.Height)
@@ -122,7 +120,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job4_ClickEnElBotonLevantaClickBoton()
+    Public Sub ClickEnElBotonLevantaClickBoton()
         panel.Valor = "sala 1"
         Boton.PerformClick()
 
@@ -133,7 +131,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job4_ClickEnLaImagenLevantaYEnLaEtiquetaNada()
+    Public Sub ClickEnLaImagenLevantaYEnLaEtiquetaNada()
         Levantar(Etiqueta, "OnClick", EventArgs.Empty)
         Assert.Empty(clicks)
 
@@ -144,7 +142,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job5_MovimientoSobreElBotonLevantaMouseMouveBoton()
+    Public Sub MovimientoSobreElBotonLevantaMouseMouveBoton()
         Levantar(Boton, "OnMouseMove", Movimiento())
 
         Dim evento = Assert.Single(movimientos)
@@ -153,7 +151,7 @@ Public Class PruebasObjetoPanel
     End Sub
 
     <Fact>
-    Public Sub Job5_MovimientoSobreLaImagenLevantaYSobreLaEtiquetaNada()
+    Public Sub MovimientoSobreLaImagenLevantaYSobreLaEtiquetaNada()
         Levantar(Etiqueta, "OnMouseMove", Movimiento())
         Assert.Empty(movimientos)
 
